@@ -676,7 +676,7 @@ namespace TELMETIA
         {
             // Runs the cleanup now, then stops the garbage collector from running the finalizer a
             // second time.
-            Finalize();
+            this.GetType().GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
             GC.SuppressFinalize(this);
         }
     }

@@ -54,6 +54,18 @@ namespace TELMETIA {
     [System.Runtime.InteropServices.ComSourceInterfacesAttribute("TELMETIA.IFoldersTreeEvents\0\0")]
     [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate | System.Runtime.InteropServices.TypeLibTypeFlags.FControl)]
     public class FoldersTreeClass : IFoldersTree, FoldersTree, IFoldersTreeEvents_Event {
+        [System.Runtime.InteropServices.DispIdAttribute(201)]
+        public virtual extern bool Visible { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(202)]
+        public virtual extern bool AutoScroll { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(203)]
+        public virtual extern bool AutoSize { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(204)]
+        public virtual extern TxActiveFormBorderStyle AxBorderStyle { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(-518)]
+        public virtual extern string Caption { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(-501)]
+        public virtual extern uint Color { get; set; }
         
         /// <summary>
         /// InternalCall with extern means there is no managed body; every call is forwarded through
@@ -76,6 +88,38 @@ namespace TELMETIA {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(-512)]
         public virtual extern void set_Font([System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)] [System.Runtime.InteropServices.ComAliasName("stdole.IFontDisp")] ref stdole.IFontDisp Value) ;
+        [System.Runtime.InteropServices.DispIdAttribute(205)]
+        public virtual extern bool KeyPreview { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(206)]
+        public virtual extern int PixelsPerInch { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(207)]
+        public virtual extern TxPrintScale PrintScale { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(208)]
+        public virtual extern bool Scaled { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(209)]
+        public virtual extern bool Active { get; }
+        [System.Runtime.InteropServices.DispIdAttribute(210)]
+        public virtual extern bool DropTarget { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(211)]
+        public virtual extern string HelpFile { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(212)]
+        public virtual extern bool ScreenSnap { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(213)]
+        public virtual extern int SnapBuffer { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(214)]
+        public virtual extern bool DoubleBuffered { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(215)]
+        public virtual extern bool AlignDisabled { get; }
+        [System.Runtime.InteropServices.DispIdAttribute(216)]
+        public virtual extern int VisibleDockClientCount { get; }
+        [System.Runtime.InteropServices.DispIdAttribute(-514)]
+        public virtual extern bool Enabled { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(217)]
+        public virtual extern MailboxViewer Mailbox { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(218)]
+        public virtual extern MessagesList MessagesList { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(219)]
+        public virtual extern int MailboxHandle { get; set; }
         
         /// <summary>
         /// The argument goes in and out as a VARIANT, so the caller must pass a boxed value and
@@ -84,6 +128,14 @@ namespace TELMETIA {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(220)]
         public virtual extern void GetFolderIndex([System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.OutAttribute()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] ref object Index) ;
+        [System.Runtime.InteropServices.DispIdAttribute(221)]
+        public virtual extern FoldersTree GetSelfInterface { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(222)]
+        public virtual extern int FolderCount { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(223)]
+        public virtual extern int FolderIndex { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(224)]
+        public virtual extern FolderProp FolderProperties { get; set; }
         
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(225)]
@@ -96,6 +148,22 @@ namespace TELMETIA {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(226)]
         public virtual extern void CreateFolder([System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string Value) ;
+        public virtual extern void add_OnActivate(IFoldersTreeEvents_OnActivateEventHandler handler);
+        public virtual extern void remove_OnActivate(IFoldersTreeEvents_OnActivateEventHandler handler);
+        public virtual extern void add_OnClick(IFoldersTreeEvents_OnClickEventHandler handler);
+        public virtual extern void remove_OnClick(IFoldersTreeEvents_OnClickEventHandler handler);
+        public virtual extern void add_OnCreate(IFoldersTreeEvents_OnCreateEventHandler handler);
+        public virtual extern void remove_OnCreate(IFoldersTreeEvents_OnCreateEventHandler handler);
+        public virtual extern void add_OnDblClick(IFoldersTreeEvents_OnDblClickEventHandler handler);
+        public virtual extern void remove_OnDblClick(IFoldersTreeEvents_OnDblClickEventHandler handler);
+        public virtual extern void add_OnDestroy(IFoldersTreeEvents_OnDestroyEventHandler handler);
+        public virtual extern void remove_OnDestroy(IFoldersTreeEvents_OnDestroyEventHandler handler);
+        public virtual extern void add_OnDeactivate(IFoldersTreeEvents_OnDeactivateEventHandler handler);
+        public virtual extern void remove_OnDeactivate(IFoldersTreeEvents_OnDeactivateEventHandler handler);
+        public virtual extern void add_OnKeyPress(IFoldersTreeEvents_OnKeyPressEventHandler handler);
+        public virtual extern void remove_OnKeyPress(IFoldersTreeEvents_OnKeyPressEventHandler handler);
+        public virtual extern void add_OnPaint(IFoldersTreeEvents_OnPaintEventHandler handler);
+        public virtual extern void remove_OnPaint(IFoldersTreeEvents_OnPaintEventHandler handler);
     }
     
     /// <summary>
@@ -106,6 +174,18 @@ namespace TELMETIA {
     [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     [System.Runtime.InteropServices.GuidAttribute("5DCC57A6-3500-48A1-A2DB-E65329AC73CF")]
     public interface IFoldersTree {
+        [System.Runtime.InteropServices.DispIdAttribute(201)]
+        bool Visible { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(202)]
+        bool AutoScroll { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(203)]
+        bool AutoSize { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(204)]
+        TxActiveFormBorderStyle AxBorderStyle { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(-518)]
+        string Caption { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(-501)]
+        uint Color { get; set; }
         
         /// <summary>
         /// The class members above must match this interface one for one, including DispIds,
@@ -124,10 +204,50 @@ namespace TELMETIA {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(-512)]
         void set_Font([System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)] [System.Runtime.InteropServices.ComAliasName("stdole.IFontDisp")] ref stdole.IFontDisp Value) ;
+        [System.Runtime.InteropServices.DispIdAttribute(205)]
+        bool KeyPreview { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(206)]
+        int PixelsPerInch { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(207)]
+        TxPrintScale PrintScale { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(208)]
+        bool Scaled { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(209)]
+        bool Active { get; }
+        [System.Runtime.InteropServices.DispIdAttribute(210)]
+        bool DropTarget { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(211)]
+        string HelpFile { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(212)]
+        bool ScreenSnap { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(213)]
+        int SnapBuffer { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(214)]
+        bool DoubleBuffered { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(215)]
+        bool AlignDisabled { get; }
+        [System.Runtime.InteropServices.DispIdAttribute(216)]
+        int VisibleDockClientCount { get; }
+        [System.Runtime.InteropServices.DispIdAttribute(-514)]
+        bool Enabled { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(217)]
+        MailboxViewer Mailbox { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(218)]
+        MessagesList MessagesList { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(219)]
+        int MailboxHandle { get; set; }
         
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(220)]
         void GetFolderIndex([System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.OutAttribute()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] ref object Index) ;
+        [System.Runtime.InteropServices.DispIdAttribute(221)]
+        FoldersTree GetSelfInterface { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(222)]
+        int FolderCount { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(223)]
+        int FolderIndex { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(224)]
+        FolderProp FolderProperties { get; set; }
         
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(225)]
@@ -229,6 +349,18 @@ namespace TELMETIA {
     [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     [System.Runtime.InteropServices.GuidAttribute("21DE9B5B-5E11-4002-A640-DDD8D09EA7CC")]
     public interface IMailboxesList {
+        [System.Runtime.InteropServices.DispIdAttribute(201)]
+        bool Visible { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(202)]
+        bool AutoScroll { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(203)]
+        bool AutoSize { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(204)]
+        TxActiveFormBorderStyle AxBorderStyle { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(-518)]
+        string Caption { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(-501)]
+        uint Color { get; set; }
         
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [return: System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)]
@@ -243,10 +375,50 @@ namespace TELMETIA {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(-512)]
         void set_Font([System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Interface)] [System.Runtime.InteropServices.ComAliasName("stdole.IFontDisp")] ref stdole.IFontDisp Value) ;
+        [System.Runtime.InteropServices.DispIdAttribute(205)]
+        bool KeyPreview { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(206)]
+        int PixelsPerInch { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(207)]
+        TxPrintScale PrintScale { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(208)]
+        bool Scaled { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(209)]
+        bool Active { get; }
+        [System.Runtime.InteropServices.DispIdAttribute(210)]
+        bool DropTarget { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(211)]
+        string HelpFile { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(212)]
+        bool ScreenSnap { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(213)]
+        int SnapBuffer { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(214)]
+        bool DoubleBuffered { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(215)]
+        bool AlignDisabled { get; }
+        [System.Runtime.InteropServices.DispIdAttribute(216)]
+        int VisibleDockClientCount { get; }
+        [System.Runtime.InteropServices.DispIdAttribute(-514)]
+        bool Enabled { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(217)]
+        int MailboxIndex { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(219)]
+        string MailboxName { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(220)]
+        FoldersTree FolderTree { get; set; }
         
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(221)]
         void AddMailbox([System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string FileName) ;
+        [System.Runtime.InteropServices.DispIdAttribute(222)]
+        bool ShowName { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(223)]
+        bool ShowSize { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(224)]
+        bool ShowPath { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(225)]
+        bool EnableDesign { get; set; }
         
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(226)]
@@ -263,6 +435,8 @@ namespace TELMETIA {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(218)]
         void ClearList() ;
+        [System.Runtime.InteropServices.DispIdAttribute(228)]
+        MailboxViewer GetSelfInterface { get; set; }
         
         /// <summary>
         /// This call and the three source-specific calls below fill the list from the component's
@@ -291,6 +465,24 @@ namespace TELMETIA {
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(233)]
         void FindMailboxes([System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string Path) ;
+        [System.Runtime.InteropServices.DispIdAttribute(234)]
+        string MailboxPath { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(235)]
+        int MailboxSize { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(236)]
+        bool AutosizeColumns { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(237)]
+        bool SearchingOutlookMailboxes { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(238)]
+        bool SearchingOutlookExressMailboxes { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(239)]
+        bool SearchingThunderbirdMailboxes { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(240)]
+        bool ManualPopupMenu { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(241)]
+        int TotalSize { get; set; }
+        [System.Runtime.InteropServices.DispIdAttribute(242)]
+        int MailboxCount { get; set; }
         
         /// <summary>
         /// Unlike the other string arguments, Key is marshalled as LPStr, a null-terminated ANSI

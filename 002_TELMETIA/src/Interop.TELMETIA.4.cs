@@ -80,6 +80,18 @@ namespace TELMETIA
     [ComImport, Guid("624B3D80-B4A4-47E4-ACC3-16466C41F030"), TypeLibType(0x1040)]
     public interface IMessageBrowser
     {
+        [DispId(201)]
+        bool Visible { get; set; }
+        [DispId(202)]
+        bool AutoScroll { get; set; }
+        [DispId(203)]
+        bool AutoSize { get; set; }
+        [DispId(204)]
+        TxActiveFormBorderStyle AxBorderStyle { get; set; }
+        [DispId(-518)]
+        string Caption { get; set; }
+        [DispId(-501)]
+        uint Color { get; set; }
         /// <summary>
         /// DispId -512 is the standard OLE font property. The get, let and set accessors share it
         /// and differ only in the kind of property access made through IDispatch.
@@ -95,6 +107,38 @@ namespace TELMETIA
         void let_Font([In, MarshalAs(UnmanagedType.Interface)] stdole.IFontDisp Value);
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), SpecialName, DispId(-512)]
         void set_Font([In, MarshalAs(UnmanagedType.Interface)] ref stdole.IFontDisp Value);
+        [DispId(205)]
+        bool KeyPreview { get; set; }
+        [DispId(206)]
+        int PixelsPerInch { get; set; }
+        [DispId(207)]
+        TxPrintScale PrintScale { get; set; }
+        [DispId(208)]
+        bool Scaled { get; set; }
+        [DispId(209)]
+        bool Active { get; }
+        [DispId(210)]
+        bool DropTarget { get; set; }
+        [DispId(211)]
+        string HelpFile { get; set; }
+        [DispId(212)]
+        bool ScreenSnap { get; set; }
+        [DispId(213)]
+        int SnapBuffer { get; set; }
+        [DispId(214)]
+        bool DoubleBuffered { get; set; }
+        [DispId(215)]
+        bool AlignDisabled { get; }
+        [DispId(216)]
+        int VisibleDockClientCount { get; }
+        [DispId(-514)]
+        bool Enabled { get; set; }
+        [DispId(217)]
+        MessagesList MessagesList { get; set; }
+        [DispId(218)]
+        bool ShowHTML { get; set; }
+        [DispId(219)]
+        bool ShowAttach { get; set; }
     }
 
     /// <summary>
@@ -153,6 +197,18 @@ namespace TELMETIA
     [ComImport, Guid("3ABF651A-7C8B-4234-B9E4-48A82BD18366"), TypeLibType(0x1040)]
     public interface IMessagesList
     {
+        [DispId(201)]
+        bool Visible { get; set; }
+        [DispId(202)]
+        bool AutoScroll { get; set; }
+        [DispId(203)]
+        bool AutoSize { get; set; }
+        [DispId(204)]
+        TxActiveFormBorderStyle AxBorderStyle { get; set; }
+        [DispId(-518)]
+        string Caption { get; set; }
+        [DispId(-501)]
+        uint Color { get; set; }
         [return: MarshalAs(UnmanagedType.Interface)]
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(-512), SpecialName]
         stdole.IFontDisp get_Font();
@@ -160,6 +216,44 @@ namespace TELMETIA
         void let_Font([In, MarshalAs(UnmanagedType.Interface)] stdole.IFontDisp Value);
         [SpecialName, DispId(-512), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         void set_Font([In, MarshalAs(UnmanagedType.Interface)] ref stdole.IFontDisp Value);
+        [DispId(205)]
+        bool KeyPreview { get; set; }
+        [DispId(206)]
+        int PixelsPerInch { get; set; }
+        [DispId(207)]
+        TxPrintScale PrintScale { get; set; }
+        [DispId(208)]
+        bool Scaled { get; set; }
+        [DispId(209)]
+        bool Active { get; }
+        [DispId(210)]
+        bool DropTarget { get; set; }
+        [DispId(211)]
+        string HelpFile { get; set; }
+        [DispId(212)]
+        bool ScreenSnap { get; set; }
+        [DispId(213)]
+        int SnapBuffer { get; set; }
+        [DispId(214)]
+        bool DoubleBuffered { get; set; }
+        [DispId(215)]
+        bool AlignDisabled { get; }
+        [DispId(216)]
+        int VisibleDockClientCount { get; }
+        [DispId(-514)]
+        bool Enabled { get; set; }
+        [DispId(217)]
+        FoldersTree FoldersTree { get; set; }
+        [DispId(218)]
+        MessageBrowser MessageBrowser { get; set; }
+        [DispId(219)]
+        int MailboxHandle { get; set; }
+        [DispId(220)]
+        int FolderIndex { get; set; }
+        [DispId(221)]
+        int MessageIndex { get; set; }
+        [DispId(222)]
+        MessagesList GetSelfInterface { get; set; }
     }
 
     /// <summary>
@@ -219,6 +313,18 @@ namespace TELMETIA
     [ComImport, Guid("216FC024-868B-498F-98AC-C6138C07C829"), ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("TELMETIA.IMailboxesListEvents\0\0"), TypeLibType(TypeLibTypeFlags.FControl | TypeLibTypeFlags.FCanCreate)]
     public class MailboxViewerClass : IMailboxesList, MailboxViewer, IMailboxesListEvents_Event
     {
+        [DispId(201)]
+        public virtual extern bool Visible { get; set; }
+        [DispId(202)]
+        public virtual extern bool AutoScroll { get; set; }
+        [DispId(203)]
+        public virtual extern bool AutoSize { get; set; }
+        [DispId(204)]
+        public virtual extern TxActiveFormBorderStyle AxBorderStyle { get; set; }
+        [DispId(-518)]
+        public virtual extern string Caption { get; set; }
+        [DispId(-501)]
+        public virtual extern uint Color { get; set; }
         [return: MarshalAs(UnmanagedType.Interface)]
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), SpecialName, DispId(-512)]
         public virtual extern stdole.IFontDisp get_Font();
@@ -229,6 +335,38 @@ namespace TELMETIA
 
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), SpecialName, DispId(-512)]
         public virtual extern void set_Font([In, MarshalAs(UnmanagedType.Interface)] ref stdole.IFontDisp Value);
+        [DispId(205)]
+        public virtual extern bool KeyPreview { get; set; }
+        [DispId(206)]
+        public virtual extern int PixelsPerInch { get; set; }
+        [DispId(207)]
+        public virtual extern TxPrintScale PrintScale { get; set; }
+        [DispId(208)]
+        public virtual extern bool Scaled { get; set; }
+        [DispId(209)]
+        public virtual extern bool Active { get; }
+        [DispId(210)]
+        public virtual extern bool DropTarget { get; set; }
+        [DispId(211)]
+        public virtual extern string HelpFile { get; set; }
+        [DispId(212)]
+        public virtual extern bool ScreenSnap { get; set; }
+        [DispId(213)]
+        public virtual extern int SnapBuffer { get; set; }
+        [DispId(214)]
+        public virtual extern bool DoubleBuffered { get; set; }
+        [DispId(215)]
+        public virtual extern bool AlignDisabled { get; }
+        [DispId(216)]
+        public virtual extern int VisibleDockClientCount { get; }
+        [DispId(-514)]
+        public virtual extern bool Enabled { get; set; }
+        [DispId(217)]
+        public virtual extern int MailboxIndex { get; set; }
+        [DispId(219)]
+        public virtual extern string MailboxName { get; set; }
+        [DispId(220)]
+        public virtual extern FoldersTree FolderTree { get; set; }
 
         /// <summary>
         /// FileName is marshalled as a BSTR. A null string reaches the control as a null BSTR, and
@@ -236,6 +374,14 @@ namespace TELMETIA
         /// </summary>
         [DispId(0xdd), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         public virtual extern void AddMailbox([In, MarshalAs(UnmanagedType.BStr)] string FileName);
+        [DispId(222)]
+        public virtual extern bool ShowName { get; set; }
+        [DispId(223)]
+        public virtual extern bool ShowSize { get; set; }
+        [DispId(224)]
+        public virtual extern bool ShowPath { get; set; }
+        [DispId(225)]
+        public virtual extern bool EnableDesign { get; set; }
 
         [DispId(0xe2), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         public virtual extern void OpenMailboxFolder();
@@ -245,6 +391,8 @@ namespace TELMETIA
 
         [DispId(0xda), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         public virtual extern void ClearList();
+        [DispId(228)]
+        public virtual extern MailboxViewer GetSelfInterface { get; set; }
 
         /// <summary>
         /// A separate method per source, at DispIds 0xe5 to 0xe8. It sits next to the Outlook,
@@ -267,6 +415,24 @@ namespace TELMETIA
         /// </summary>
         [DispId(0xe9), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         public virtual extern void FindMailboxes([In, MarshalAs(UnmanagedType.BStr)] string Path);
+        [DispId(234)]
+        public virtual extern string MailboxPath { get; set; }
+        [DispId(235)]
+        public virtual extern int MailboxSize { get; set; }
+        [DispId(236)]
+        public virtual extern bool AutosizeColumns { get; set; }
+        [DispId(237)]
+        public virtual extern bool SearchingOutlookMailboxes { get; set; }
+        [DispId(238)]
+        public virtual extern bool SearchingOutlookExressMailboxes { get; set; }
+        [DispId(239)]
+        public virtual extern bool SearchingThunderbirdMailboxes { get; set; }
+        [DispId(240)]
+        public virtual extern bool ManualPopupMenu { get; set; }
+        [DispId(241)]
+        public virtual extern int TotalSize { get; set; }
+        [DispId(242)]
+        public virtual extern int MailboxCount { get; set; }
 
         /// <summary>
         /// Unlike the BSTR parameters above, Key is marshalled as an ANSI LPStr. Characters outside
@@ -274,6 +440,26 @@ namespace TELMETIA
         /// </summary>
         [DispId(0xf3), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         public virtual extern void SetRegistKey([In, MarshalAs(UnmanagedType.LPStr)] string Key);
+        public virtual extern void add_OnActivate(IMailboxesListEvents_OnActivateEventHandler handler);
+        public virtual extern void remove_OnActivate(IMailboxesListEvents_OnActivateEventHandler handler);
+        public virtual extern void add_OnClick(IMailboxesListEvents_OnClickEventHandler handler);
+        public virtual extern void remove_OnClick(IMailboxesListEvents_OnClickEventHandler handler);
+        public virtual extern void add_OnCreate(IMailboxesListEvents_OnCreateEventHandler handler);
+        public virtual extern void remove_OnCreate(IMailboxesListEvents_OnCreateEventHandler handler);
+        public virtual extern void add_OnDblClick(IMailboxesListEvents_OnDblClickEventHandler handler);
+        public virtual extern void remove_OnDblClick(IMailboxesListEvents_OnDblClickEventHandler handler);
+        public virtual extern void add_OnDestroy(IMailboxesListEvents_OnDestroyEventHandler handler);
+        public virtual extern void remove_OnDestroy(IMailboxesListEvents_OnDestroyEventHandler handler);
+        public virtual extern void add_OnDeactivate(IMailboxesListEvents_OnDeactivateEventHandler handler);
+        public virtual extern void remove_OnDeactivate(IMailboxesListEvents_OnDeactivateEventHandler handler);
+        public virtual extern void add_OnKeyPress(IMailboxesListEvents_OnKeyPressEventHandler handler);
+        public virtual extern void remove_OnKeyPress(IMailboxesListEvents_OnKeyPressEventHandler handler);
+        public virtual extern void add_OnPaint(IMailboxesListEvents_OnPaintEventHandler handler);
+        public virtual extern void remove_OnPaint(IMailboxesListEvents_OnPaintEventHandler handler);
+        public virtual extern void add_OnMailboxChange(IMailboxesListEvents_OnMailboxChangeEventHandler handler);
+        public virtual extern void remove_OnMailboxChange(IMailboxesListEvents_OnMailboxChangeEventHandler handler);
+        public virtual extern void add_OnListChange(IMailboxesListEvents_OnListChangeEventHandler handler);
+        public virtual extern void remove_OnListChange(IMailboxesListEvents_OnListChangeEventHandler handler);
     }
 
     /// <summary>
@@ -283,6 +469,18 @@ namespace TELMETIA
     [ComImport, Guid("120EDFD6-9014-4418-8565-866016828285"), ComSourceInterfaces("TELMETIA.IMessageBrowserEvents\0\0"), TypeLibType(TypeLibTypeFlags.FControl | TypeLibTypeFlags.FCanCreate), ClassInterface(ClassInterfaceType.None)]
     public class MessageBrowserClass : IMessageBrowser, MessageBrowser, IMessageBrowserEvents_Event
     {
+        [DispId(201)]
+        public virtual extern bool Visible { get; set; }
+        [DispId(202)]
+        public virtual extern bool AutoScroll { get; set; }
+        [DispId(203)]
+        public virtual extern bool AutoSize { get; set; }
+        [DispId(204)]
+        public virtual extern TxActiveFormBorderStyle AxBorderStyle { get; set; }
+        [DispId(-518)]
+        public virtual extern string Caption { get; set; }
+        [DispId(-501)]
+        public virtual extern uint Color { get; set; }
         [return: MarshalAs(UnmanagedType.Interface)]
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), SpecialName, DispId(-512)]
         public virtual extern stdole.IFontDisp get_Font();
@@ -292,6 +490,54 @@ namespace TELMETIA
 
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), SpecialName, DispId(-512)]
         public virtual extern void set_Font([In, MarshalAs(UnmanagedType.Interface)] ref stdole.IFontDisp Value);
+        [DispId(205)]
+        public virtual extern bool KeyPreview { get; set; }
+        [DispId(206)]
+        public virtual extern int PixelsPerInch { get; set; }
+        [DispId(207)]
+        public virtual extern TxPrintScale PrintScale { get; set; }
+        [DispId(208)]
+        public virtual extern bool Scaled { get; set; }
+        [DispId(209)]
+        public virtual extern bool Active { get; }
+        [DispId(210)]
+        public virtual extern bool DropTarget { get; set; }
+        [DispId(211)]
+        public virtual extern string HelpFile { get; set; }
+        [DispId(212)]
+        public virtual extern bool ScreenSnap { get; set; }
+        [DispId(213)]
+        public virtual extern int SnapBuffer { get; set; }
+        [DispId(214)]
+        public virtual extern bool DoubleBuffered { get; set; }
+        [DispId(215)]
+        public virtual extern bool AlignDisabled { get; }
+        [DispId(216)]
+        public virtual extern int VisibleDockClientCount { get; }
+        [DispId(-514)]
+        public virtual extern bool Enabled { get; set; }
+        [DispId(217)]
+        public virtual extern MessagesList MessagesList { get; set; }
+        [DispId(218)]
+        public virtual extern bool ShowHTML { get; set; }
+        [DispId(219)]
+        public virtual extern bool ShowAttach { get; set; }
+        public virtual extern void add_OnActivate(IMessageBrowserEvents_OnActivateEventHandler handler);
+        public virtual extern void remove_OnActivate(IMessageBrowserEvents_OnActivateEventHandler handler);
+        public virtual extern void add_OnClick(IMessageBrowserEvents_OnClickEventHandler handler);
+        public virtual extern void remove_OnClick(IMessageBrowserEvents_OnClickEventHandler handler);
+        public virtual extern void add_OnCreate(IMessageBrowserEvents_OnCreateEventHandler handler);
+        public virtual extern void remove_OnCreate(IMessageBrowserEvents_OnCreateEventHandler handler);
+        public virtual extern void add_OnDblClick(IMessageBrowserEvents_OnDblClickEventHandler handler);
+        public virtual extern void remove_OnDblClick(IMessageBrowserEvents_OnDblClickEventHandler handler);
+        public virtual extern void add_OnDestroy(IMessageBrowserEvents_OnDestroyEventHandler handler);
+        public virtual extern void remove_OnDestroy(IMessageBrowserEvents_OnDestroyEventHandler handler);
+        public virtual extern void add_OnDeactivate(IMessageBrowserEvents_OnDeactivateEventHandler handler);
+        public virtual extern void remove_OnDeactivate(IMessageBrowserEvents_OnDeactivateEventHandler handler);
+        public virtual extern void add_OnKeyPress(IMessageBrowserEvents_OnKeyPressEventHandler handler);
+        public virtual extern void remove_OnKeyPress(IMessageBrowserEvents_OnKeyPressEventHandler handler);
+        public virtual extern void add_OnPaint(IMessageBrowserEvents_OnPaintEventHandler handler);
+        public virtual extern void remove_OnPaint(IMessageBrowserEvents_OnPaintEventHandler handler);
     }
 
     /// <summary>
@@ -301,6 +547,18 @@ namespace TELMETIA
     [ComSourceInterfaces("TELMETIA.IMessagesListEvents\0\0"), TypeLibType(TypeLibTypeFlags.FControl | TypeLibTypeFlags.FCanCreate), ClassInterface(ClassInterfaceType.None), Guid("20E4EE42-996F-4C0E-867B-CBCEBAB280B5"), ComImport]
     public class MessagesListClass : IMessagesList, MessagesList, IMessagesListEvents_Event
     {
+        [DispId(201)]
+        public virtual extern bool Visible { get; set; }
+        [DispId(202)]
+        public virtual extern bool AutoScroll { get; set; }
+        [DispId(203)]
+        public virtual extern bool AutoSize { get; set; }
+        [DispId(204)]
+        public virtual extern TxActiveFormBorderStyle AxBorderStyle { get; set; }
+        [DispId(-518)]
+        public virtual extern string Caption { get; set; }
+        [DispId(-501)]
+        public virtual extern uint Color { get; set; }
         [return: MarshalAs(UnmanagedType.Interface)]
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), SpecialName, DispId(-512)]
         public virtual extern stdole.IFontDisp get_Font();
@@ -310,6 +568,60 @@ namespace TELMETIA
 
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), SpecialName, DispId(-512)]
         public virtual extern void set_Font([In, MarshalAs(UnmanagedType.Interface)] ref stdole.IFontDisp Value);
+        [DispId(205)]
+        public virtual extern bool KeyPreview { get; set; }
+        [DispId(206)]
+        public virtual extern int PixelsPerInch { get; set; }
+        [DispId(207)]
+        public virtual extern TxPrintScale PrintScale { get; set; }
+        [DispId(208)]
+        public virtual extern bool Scaled { get; set; }
+        [DispId(209)]
+        public virtual extern bool Active { get; }
+        [DispId(210)]
+        public virtual extern bool DropTarget { get; set; }
+        [DispId(211)]
+        public virtual extern string HelpFile { get; set; }
+        [DispId(212)]
+        public virtual extern bool ScreenSnap { get; set; }
+        [DispId(213)]
+        public virtual extern int SnapBuffer { get; set; }
+        [DispId(214)]
+        public virtual extern bool DoubleBuffered { get; set; }
+        [DispId(215)]
+        public virtual extern bool AlignDisabled { get; }
+        [DispId(216)]
+        public virtual extern int VisibleDockClientCount { get; }
+        [DispId(-514)]
+        public virtual extern bool Enabled { get; set; }
+        [DispId(217)]
+        public virtual extern FoldersTree FoldersTree { get; set; }
+        [DispId(218)]
+        public virtual extern MessageBrowser MessageBrowser { get; set; }
+        [DispId(219)]
+        public virtual extern int MailboxHandle { get; set; }
+        [DispId(220)]
+        public virtual extern int FolderIndex { get; set; }
+        [DispId(221)]
+        public virtual extern int MessageIndex { get; set; }
+        [DispId(222)]
+        public virtual extern MessagesList GetSelfInterface { get; set; }
+        public virtual extern void add_OnActivate(IMessagesListEvents_OnActivateEventHandler handler);
+        public virtual extern void remove_OnActivate(IMessagesListEvents_OnActivateEventHandler handler);
+        public virtual extern void add_OnClick(IMessagesListEvents_OnClickEventHandler handler);
+        public virtual extern void remove_OnClick(IMessagesListEvents_OnClickEventHandler handler);
+        public virtual extern void add_OnCreate(IMessagesListEvents_OnCreateEventHandler handler);
+        public virtual extern void remove_OnCreate(IMessagesListEvents_OnCreateEventHandler handler);
+        public virtual extern void add_OnDblClick(IMessagesListEvents_OnDblClickEventHandler handler);
+        public virtual extern void remove_OnDblClick(IMessagesListEvents_OnDblClickEventHandler handler);
+        public virtual extern void add_OnDestroy(IMessagesListEvents_OnDestroyEventHandler handler);
+        public virtual extern void remove_OnDestroy(IMessagesListEvents_OnDestroyEventHandler handler);
+        public virtual extern void add_OnDeactivate(IMessagesListEvents_OnDeactivateEventHandler handler);
+        public virtual extern void remove_OnDeactivate(IMessagesListEvents_OnDeactivateEventHandler handler);
+        public virtual extern void add_OnKeyPress(IMessagesListEvents_OnKeyPressEventHandler handler);
+        public virtual extern void remove_OnKeyPress(IMessagesListEvents_OnKeyPressEventHandler handler);
+        public virtual extern void add_OnPaint(IMessagesListEvents_OnPaintEventHandler handler);
+        public virtual extern void remove_OnPaint(IMessagesListEvents_OnPaintEventHandler handler);
     }
 
     /// <summary>
