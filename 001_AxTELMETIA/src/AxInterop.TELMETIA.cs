@@ -200,7 +200,7 @@ namespace AxTELMETIA
                 if (((this.ocx != null) 
                             && this.PropsValid()))
                 {
-                    return AxHost.GetFontFromIFont(this.ocx.Font);
+                    return AxHost.GetFontFromIFont(this.ocx.get_Font());
                 }
                 return base.Font;
             }
@@ -901,21 +901,6 @@ namespace AxTELMETIA
             {
                 this.onPaintEvent(sender, e);
             }
-        }
-    }
-    
-    /// <summary>
-    /// Carries the key code of an OnKeyPress event from the ActiveX control. The field is public
-    /// and can be changed.
-    /// </summary>
-    public class IMessagesListEvents_OnKeyPressEvent
-    {
-        
-        public short key;
-        
-        public IMessagesListEvents_OnKeyPressEvent(short key)
-        {
-            this.key = key;
         }
     }
 }

@@ -195,7 +195,7 @@ namespace AxTELMETIA
 				// control's font then would return an incomplete value.
 				if (this.ocx != null && this.PropsValid())
 				{
-					return System.Windows.Forms.AxHost.GetFontFromIFont(this.ocx.Font);
+					return System.Windows.Forms.AxHost.GetFontFromIFont(this.ocx.get_Font());
 				}
 				return base.Font;
 			}

@@ -8,19 +8,6 @@ namespace AxTELMETIA {
     
     
     /// <summary>
-    /// Carries the key code of a key press from the mailboxes list events; the value is a short as
-    /// delivered by the COM event, not a Windows Forms Keys value.
-    /// </summary>
-    public class IMailboxesListEvents_OnKeyPressEvent {
-        
-        public short key;
-        
-        public IMailboxesListEvents_OnKeyPressEvent(short key) {
-            this.key = key;
-        }
-    }
-    
-    /// <summary>
     /// Designer-visible host for the folder tree COM control; the class id here must match the one
     /// passed to the base constructor or the host will create a different control than its
     /// interfaces expect.
@@ -164,7 +151,7 @@ namespace AxTELMETIA {
             get {
                 if (((this.ocx != null) 
                             && this.PropsValid())) {
-                    return AxHost.GetFontFromIFont(this.ocx.Font);
+                    return AxHost.GetFontFromIFont(this.ocx.get_Font());
                 }
                 return base.Font;
             }
@@ -683,19 +670,6 @@ namespace AxTELMETIA {
             if ((this.OnPaint != null)) {
                 this.OnPaint(sender, e);
             }
-        }
-    }
-    
-    /// <summary>
-    /// Event data for the folder tree key press; the key is the raw short passed by the COM
-    /// control.
-    /// </summary>
-    public class IFoldersTreeEvents_OnKeyPressEvent {
-        
-        public short key;
-        
-        public IFoldersTreeEvents_OnKeyPressEvent(short key) {
-            this.key = key;
         }
     }
 }

@@ -188,7 +188,7 @@ namespace AxTELMETIA
 				// PropsValid guards against reading from the control while AxHost is still loading
 				// or saving its persisted state.
 				if ((ocx != null) && PropsValid()) {
-					return GetFontFromIFont(ocx.Font);
+					return GetFontFromIFont(ocx.get_Font());
 				}
 				return base.Font;
 			}
