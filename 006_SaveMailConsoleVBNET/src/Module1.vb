@@ -88,7 +88,7 @@ Module Module1
                                 nRes = SaveMailToFileAs(hMailbox, Folder, Mail, MailStorePath, 4)
                             Case Else
                                 Console.WriteLine("Bad object type.")
-                                nRes = 16
+                                nRes = 10
                         End Select
                         If nRes = 0 Then
                             NumberOfProcessedObjects = NumberOfProcessedObjects + 1
@@ -96,11 +96,11 @@ Module Module1
 
                         ' Exit For leaves only the mail loop, so the folder loop still goes on to
                         ' the next folder.
-                        If nRes = 22 Then
+                        If nRes = 16 Then
                             Console.WriteLine("You use unregistered Mail Processor SDK copy.")
                             Exit For
                         End If
-                        If nRes = 16 Then
+                        If nRes = 10 Then
                             Exit For
                         End If
 
