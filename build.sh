@@ -4,7 +4,8 @@ set -euo pipefail
 cd "$(dirname "$0")"
 make -C stubs/engine
 dotnet build MailPrograms.slnx
-runner="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
+packages="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')"
+runner="${packages%/}/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
 passed=0 failed=0 status=0
 for tests in tests/CSharpTests/bin/Debug/net48/CSharpTests.dll tests/VBTests/bin/Debug/net48/VBTests.dll; do
     xvfb-run -a mono "$runner" "$tests" -noshadow -parallel none | tee /tmp/xunit.out || status=1
