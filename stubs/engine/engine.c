@@ -195,6 +195,7 @@ int CloseMailbox(int handle)
     return 0;
 }
 
+/* A count answers an error as its code negated ("error if less than 0", as MPWrap says). */
 int GetFolderCount(int mailboxHandle)
 {
     Mailbox *box = mailbox_of(mailboxHandle);
