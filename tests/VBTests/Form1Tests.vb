@@ -34,8 +34,9 @@ Public Class Form1Tests
     <Fact>
     Public Sub OpensAMailboxShowsItsFoldersAndLoadsAMessageIntoTheChosenFolder()
         Dim Mailboxes As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
-        For Each File As String In IO.Directory.GetFiles(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sample"), "*", IO.SearchOption.AllDirectories)
-            Dim Target As String = Mailboxes & File.Substring(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sample").Length)
+        Dim Sample As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sample")
+        For Each File As String In IO.Directory.GetFiles(Sample, "*", IO.SearchOption.AllDirectories)
+            Dim Target As String = Mailboxes & File.Substring(Sample.Length)
             IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(Target))
             IO.File.Copy(File, Target)
         Next
