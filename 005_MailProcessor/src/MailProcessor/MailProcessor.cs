@@ -825,7 +825,7 @@ namespace MailProcessor
         /// <param name="mailIndex">Mail index.</param>
         /// <returns>Error code or OK code.</returns>
         [DllImport(LibName, EntryPoint = "DeleteMail@12", CharSet = CharSet.Ansi)]
-        public static extern int CreateMail(
+        public static extern int DeleteMail(
             int mailboxHandle,
             int folderIndex,
             int mailIndex);
