@@ -53,6 +53,7 @@ namespace SaveMailConsoleCS
             int i, j;
             String savefolder;
             int code = 0;
+            int mailbox = 0;
 
             try
             {
@@ -95,7 +96,7 @@ namespace SaveMailConsoleCS
                 savefolder += "\\";
                 Console.WriteLine("Save mail messages from " + lst[j].ToString() + " to " + savefolder);
                 int count = 0;
-                int mailbox = MailProcessor.MPWrap.OpenMailbox(lst[j].ToString());
+                mailbox = MailProcessor.MPWrap.OpenMailbox(lst[j].ToString());
                 // OpenMailbox returns a handle. It counts as opened only when greater than
                 // OMS_NOERROR (0x0F00 = 3840), so every small error code from 0 to 20 falls to the
                 // else branch.
@@ -137,9 +138,8 @@ namespace SaveMailConsoleCS
                                     break;
                                 default:
                                     Console.WriteLine("Bad object type.");
-                                    // Any type other than 1 to 3 sets OMS_BADMESSAGE, so the break
-                                    // below leaves the message loop. The folder loop still runs,
-                                    // so this line prints once per folder.
+                                    // Any type other than 1 to 3 sets OMS_BADMESSAGE, so the breaks
+                                    // below leave the message loop and then the folder loop.
                                     code = MailProcessor.MPErrors.OMS_BADMESSAGE;
                                     break;
                             }
@@ -150,8 +150,8 @@ namespace SaveMailConsoleCS
                             if (code == MailProcessor.MPErrors.OMS_MAILBOXSDKNOTREGISTER)
                             {
                                 Console.WriteLine("You use unregistered Mail Processor SDK copy.");
-                                // This break leaves only the message loop, so the remaining
-                                // folders are still tried.
+                                // This break leaves the message loop; the one after it leaves
+                                // the folder loop.
                                 break;
                             }
                             if (code == MailProcessor.MPErrors.OMS_BADMESSAGE)
@@ -160,8 +160,11 @@ namespace SaveMailConsoleCS
                             // same line.
                             Console.Write("Processed objects count: " + count.ToString() + "\r");
                         }
+                        if (code == MailProcessor.MPErrors.OMS_MAILBOXSDKNOTREGISTER || code == MailProcessor.MPErrors.OMS_BADMESSAGE)
+                            break;
                     }
-                    // This is reached only when no exception escapes the loops.
+                    // This is reached only when no exception escapes the loops; else the outer
+                    // catch closes the mailbox.
                     MailProcessor.MPWrap.CloseMailbox(mailbox);
                 }
                 else
@@ -176,6 +179,8 @@ namespace SaveMailConsoleCS
                 // This catches parse errors, a bad list index, folder creation errors, and native
                 // load failures thrown after registration.
                 Console.WriteLine("Application execute problem: " + ex.Message.ToString());
+                if (mailbox > MailProcessor.MPErrors.OMS_NOERROR)
+                    MailProcessor.MPWrap.CloseMailbox(mailbox);
             }
 
             Console.WriteLine("Press enter key to close this application.");
