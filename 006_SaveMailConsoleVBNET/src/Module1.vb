@@ -21,6 +21,7 @@ Module Module1
 
         Dim MailboxArray() As String
         Dim buff As New System.Text.StringBuilder(4018)
+        Dim hMailbox As Integer
         Try
 
             GetAllMailboxes(buff)
@@ -56,7 +57,7 @@ Module Module1
 
             Dim nRes As Integer
             Dim NumberOfProcessedObjects As Integer = 0
-            Dim hMailbox As Integer = OpenMailbox(MailboxArray(MailboxNumber).ToString)
+            hMailbox = OpenMailbox(MailboxArray(MailboxNumber).ToString)
             ' Values above 3840 are used as a mailbox handle; anything else is printed as an error
             ' code.
             If hMailbox > 3840 Then
@@ -94,8 +95,7 @@ Module Module1
                             NumberOfProcessedObjects = NumberOfProcessedObjects + 1
                         End If
 
-                        ' Exit For leaves only the mail loop, so the folder loop still goes on to
-                        ' the next folder.
+                        ' Exit For leaves the mail loop; the folder loop is left after it.
                         If nRes = 16 Then
                             Console.WriteLine("You use unregistered Mail Processor SDK copy.")
                             Exit For
@@ -108,6 +108,9 @@ Module Module1
                         ' the previous one on the same line.
                         Console.Write("Processed objects count: " & NumberOfProcessedObjects.ToString & Chr(13))
                     Next
+                    If nRes = 16 Or nRes = 10 Then
+                        Exit For
+                    End If
                 Next
                 CloseMailbox(hMailbox)
             Else
@@ -122,6 +125,9 @@ Module Module1
 
         Catch ex As Exception
             Console.WriteLine("Application execute problem: " + ex.Message.ToString)
+            If hMailbox > 3840 Then
+                CloseMailbox(hMailbox)
+            End If
         End Try
 
         Console.WriteLine("Press enter key to close this application.")
