@@ -92,7 +92,7 @@ Public Class Form1
     Private Function GetFolderIndex(ByVal FolderId As Integer) As Integer
         Dim FolderProp As Engine.TFolderProp
         GetFolderIndex = -1
-        For FolderIdx As Integer = 0 To Engine.GetFolderCount(MailboxHandle)
+        For FolderIdx As Integer = 0 To Engine.GetFolderCount(MailboxHandle) - 1
             Engine.GetFolderProp(MailboxHandle, FolderIdx, FolderProp)
             If FolderProp.Id = FolderId Then
                 GetFolderIndex = FolderProp.Index
@@ -107,6 +107,10 @@ Public Class Form1
             Exit Sub
         End If
 
+        ' The mailbox opened before is closed first, so its handle is not lost.
+        If MailboxHandle >= 3840 Then
+            Engine.CloseMailbox(MailboxHandle)
+        End If
         MailboxHandle = Engine.OpenMailboxEx(CStr(ListBox1.Items(ListBox1.SelectedIndex)), 255)
         ' Handles below 3840 count as a failed open; the tree keeps its previous contents.
         If MailboxHandle < 3840 Then
@@ -144,14 +148,18 @@ Public Class Form1
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
             Try
-                ' Any exception, including one from having no folder selected, is ignored so the
-                ' mailbox is still closed and reopened.
-                Engine.CreateMailFromFile(MailboxHandle, GetFolderIndex(TreeView1.SelectedNode.Tag), OpenFileDialog1.FileName)
+                ' Any exception, including one from having no folder selected, is reported and the
+                ' mailbox is still reopened.
+                Dim Code As Integer = Engine.CreateMailFromFile(MailboxHandle, GetFolderIndex(TreeView1.SelectedNode.Tag), OpenFileDialog1.FileName)
+                If Code <> 0 Then
+                    MessageBox.Show("Mail message load problem, code: " & Code.ToString())
+                End If
             Catch Ex As Exception
+                MessageBox.Show("Mail message load problem: " & Ex.Message)
             End Try
 
-            ' Reopening rebuilds the tree so the message counts include the new message.
-            Engine.CloseMailbox(MailboxHandle)
+            ' Reopening closes the mailbox and rebuilds the tree so the message counts include the
+            ' new message.
             OpenSelectedMailbox()
         End If
 
