@@ -552,11 +552,15 @@ namespace TELMETIA
         }
 
         /// <summary>
-        /// Only suppresses finalization. Sinks are unadvised and the connection point released
-        /// solely through the remove methods.
+        /// Unadvises every sink still connected and releases the connection point, as the other
+        /// providers' finalizers do.
         /// </summary>
         public void Dispose()
         {
+            lock (this)
+            {
+                EventProviderCleanup.Release(m_ConnectionPoint, m_aEventSinkHelpers, helper => ((IMessageBrowserEvents_SinkHelper)helper).m_dwCookie);
+            }
             GC.SuppressFinalize(this);
         }
     }

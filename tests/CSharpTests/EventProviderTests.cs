@@ -69,6 +69,7 @@ namespace CSharpTests
         [Theory]
         [InlineData(typeof(IFoldersTreeEvents))]
         [InlineData(typeof(IMailboxesListEvents))]
+        [InlineData(typeof(IMessageBrowserEvents))]
         [InlineData(typeof(IMessagesListEvents))]
         public void DisposeUnadvisesEverySinkStillConnected(Type eventInterface)
         {
