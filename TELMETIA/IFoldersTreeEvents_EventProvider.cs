@@ -22,12 +22,12 @@ namespace TELMETIA {
         /// so a released connection point is looked up afresh.
         /// </summary>
         private void Init() {
-            IConnectionPoint pConnectionPoint = null;
+            IConnectionPoint connectionPoint = null;
             // Interface id of the outgoing event interface whose connection point
             // FindConnectionPoint looks for.
             Guid guid = new Guid(new byte[] { 199, 2, 44, 160, 148, 198, 99, 69, 179, 70, 244, 204, 223, 209, 254, 185 });
-            m_ConnectionPointContainer.FindConnectionPoint(ref guid, out pConnectionPoint);
-            this.m_ConnectionPoint = (IConnectionPoint)pConnectionPoint;
+            m_ConnectionPointContainer.FindConnectionPoint(ref guid, out connectionPoint);
+            this.m_ConnectionPoint = connectionPoint;
             // Starts empty. If FindConnectionPoint throws first, both fields stay null and the
             // next add tries again.
             m_aEventSinkHelpers = new ArrayList();

@@ -85,11 +85,11 @@ namespace TELMETIA
 		/// The key code is passed by ref, so the handler's change to it is written back to the
 		/// native caller. With no handler, the value comes back unchanged.
 		/// </summary>
-		public void OnKeyPress(ref short a)
+		public void OnKeyPress(ref short key)
 		{
 			if (m_OnKeyPressDelegate != null)
 			{
-				m_OnKeyPressDelegate(ref a);
+				m_OnKeyPressDelegate(ref key);
 			}
 		}
 

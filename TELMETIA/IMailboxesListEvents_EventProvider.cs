@@ -9,9 +9,9 @@ namespace TELMETIA
     {
         // Reference to the IConnectionPointContainer
         private IConnectionPointContainer m_ConnectionPointContainer;
-        // Array of event sink helpers(_IMailboxesListEvents implementations).
+        // Array of event sink helpers (IMailboxesListEvents implementations).
         private ArrayList m_aEventSinkHelpers = null;
-        // Connection point for the _IMailboxesListEvents sink(s).
+        // Connection point for the IMailboxesListEvents sinks.
         private IConnectionPoint m_ConnectionPoint = null;
 
         /// <summary>
@@ -20,13 +20,13 @@ namespace TELMETIA
         /// </summary>
         void Init()
         {
-            IConnectionPoint tmp = null;
+            IConnectionPoint connectionPoint = null;
 
             // Interface ID of the event source interface. FindConnectionPoint fails if the
             // container exposes no connection point for it.
-            Guid _IMailboxesListEventsGUID = new Guid(new byte[] { 186, 94, 175, 140, 102, 108, 130, 66, 156, 6, 159, 136, 107, 230, 21, 9 });
-            m_ConnectionPointContainer.FindConnectionPoint(ref _IMailboxesListEventsGUID, out tmp);
-            m_ConnectionPoint = (IConnectionPoint)tmp;
+            Guid guid = new Guid(new byte[] { 186, 94, 175, 140, 102, 108, 130, 66, 156, 6, 159, 136, 107, 230, 21, 9 });
+            m_ConnectionPointContainer.FindConnectionPoint(ref guid, out connectionPoint);
+            m_ConnectionPoint = connectionPoint;
 
             // Create the sink helper array.
             m_aEventSinkHelpers = new ArrayList();

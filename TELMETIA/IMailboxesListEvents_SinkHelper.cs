@@ -86,11 +86,11 @@ namespace TELMETIA
 		/// <summary>
 		/// The ref key code lets the handler change the value that goes back to the native control.
 		/// </summary>
-		public void OnKeyPress(ref short a)
+		public void OnKeyPress(ref short key)
 		{
 			if (m_OnKeyPressDelegate != null)
 			{
-				m_OnKeyPressDelegate(ref a);
+				m_OnKeyPressDelegate(ref key);
 			}
 		}
 

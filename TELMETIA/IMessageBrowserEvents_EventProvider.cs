@@ -31,12 +31,12 @@ namespace TELMETIA
         /// </summary>
         private void Init()
         {
-            System.Runtime.InteropServices.ComTypes.IConnectionPoint ppCP = null;
+            System.Runtime.InteropServices.ComTypes.IConnectionPoint connectionPoint = null;
             // Identifies the component's event interface. If the container does not offer it, the
             // failing HRESULT surfaces as an exception and both fields keep their previous values.
-            Guid riid = new Guid(new byte[] { 0xe7, 0x23, 0xd0, 0x91, 0x84, 0x8e, 0xa8, 0x43, 0x83, 0xb2, 0x56, 0xea, 0xce, 0xe4, 0x1f, 0xf8 });
-            this.m_ConnectionPointContainer.FindConnectionPoint(ref riid, out ppCP);
-            this.m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint) ppCP;
+            Guid guid = new Guid(new byte[] { 0xe7, 0x23, 0xd0, 0x91, 0x84, 0x8e, 0xa8, 0x43, 0x83, 0xb2, 0x56, 0xea, 0xce, 0xe4, 0x1f, 0xf8 });
+            this.m_ConnectionPointContainer.FindConnectionPoint(ref guid, out connectionPoint);
+            this.m_ConnectionPoint = connectionPoint;
             this.m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
 

@@ -94,11 +94,11 @@ namespace TELMETIA
         /// The key code is passed by ref so the handler can change or clear it before the control
         /// sees it again.
         /// </summary>
-        public void OnKeyPress(ref short a)
+        public void OnKeyPress(ref short key)
         {
             if (this.m_OnKeyPressDelegate != null)
             {
-                this.m_OnKeyPressDelegate(ref a);
+                this.m_OnKeyPressDelegate(ref key);
             }
         }
 

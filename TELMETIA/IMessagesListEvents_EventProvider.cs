@@ -47,18 +47,18 @@ namespace TELMETIA
         /// </summary>
         private void Init()
         {
-            global::System.Runtime.InteropServices.ComTypes.IConnectionPoint pCP = null;
+            global::System.Runtime.InteropServices.ComTypes.IConnectionPoint connectionPoint = null;
             // These sixteen bytes are the interface ID of the event interface whose connection
             // point is requested. The Guid(byte[]) constructor reads the first three fields
             // little-endian, so the byte order differs from the textual form of the GUID.
-            global::System.Guid temp = new System.Guid(
+            global::System.Guid guid = new System.Guid(
                 new byte[] { 
                 0x03, 0x80, 0x8B, 0x29, 0x06, 0x02, 0x47, 0x4F, 0x8A, 0xFE, 0x37, 0xC8, 0x4D, 0x44, 0xF1, 0xE6
             });
             // If the container has no such connection point, this call throws. m_ConnectionPoint
             // then stays null, so the next add calls Init again.
-            m_ConnectionPointContainer.FindConnectionPoint(ref temp, out pCP);
-            this.m_ConnectionPoint = (global::System.Runtime.InteropServices.ComTypes.IConnectionPoint)pCP;
+            m_ConnectionPointContainer.FindConnectionPoint(ref guid, out connectionPoint);
+            this.m_ConnectionPoint = connectionPoint;
 
             // Initialize the ArrayList to be used to store active event sink helpers.
             this.m_aEventSinkHelpers = new global::System.Collections.ArrayList();

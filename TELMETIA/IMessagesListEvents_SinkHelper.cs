@@ -59,9 +59,9 @@ namespace TELMETIA
 		/// The key code is passed by reference, so a handler can change the value the native
 		/// control receives.
 		/// </summary>
-		public void OnKeyPress(ref short a)
+		public void OnKeyPress(ref short key)
 		{
-			if (m_OnKeyPressDelegate != null) m_OnKeyPressDelegate(ref a);
+			if (m_OnKeyPressDelegate != null) m_OnKeyPressDelegate(ref key);
 		}
 
 		public void OnPaint()
