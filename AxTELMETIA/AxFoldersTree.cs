@@ -159,8 +159,7 @@ namespace AxTELMETIA {
                 // The conversion to an OLE font happens before the null check so that base.Font
                 // always keeps the value even when the COM control is not attached yet; the COM
                 // side only receives it when ocx is set.
-                System.Drawing.Font originalFont = value;
-                stdole.IFontDisp font = ((stdole.IFontDisp)(AxHost.GetIFontFromFont(originalFont)));
+                stdole.IFontDisp font = ((stdole.IFontDisp)(AxHost.GetIFontFromFont(value)));
                 // Storing the font on the base control first means a later read without a live
                 // control returns this value rather than the default.
                 base.Font = value;

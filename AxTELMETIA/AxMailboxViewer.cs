@@ -201,10 +201,10 @@ namespace AxTELMETIA
 			}
 			set
 			{
-				stdole.IFontDisp temp0_font;
+				stdole.IFontDisp font;
 				// The conversion runs before base.Font is assigned. If it throws, the local font
 				// is left unchanged.
-				temp0_font = ((stdole.IFontDisp)System.Windows.Forms.AxHost.GetIFontFromFont(value));
+				font = ((stdole.IFontDisp)System.Windows.Forms.AxHost.GetIFontFromFont(value));
 				base.Font = value;
 				// With no live control, only the local font is kept. The control does not pick it
 				// up later from this setter.
@@ -212,7 +212,7 @@ namespace AxTELMETIA
 				{
 					// let_Font hands the IFontDisp to the control by reference rather than copying
 					// it into a property put.
-					this.ocx.let_Font(temp0_font);
+					this.ocx.let_Font(font);
 				}
 			}
 		}

@@ -217,7 +217,7 @@ namespace AxTELMETIA
                 {
                     // The font is passed through let_Font, which hands the control the font object
                     // rather than a copied value.
-                    this.ocx.let_Font(((stdole.IFontDisp)(oleFont)));
+                    this.ocx.let_Font(oleFont);
                 }
             }
         }
