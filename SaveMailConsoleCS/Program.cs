@@ -58,12 +58,11 @@ namespace SaveMailConsoleCS
             try
             {
                 MailProcessor.MPWrap.GetAllMailboxes(mailboxes);
-                String str = mailboxes.ToString();
                 char[] cr = { '\n', '\r' };
                 // Splitting on '\n' and '\r' separately leaves an empty entry between every "\r\n"
                 // pair, and one at the end if the text ends with a newline. The loop below strips
                 // those entries.
-                lst = new List<string>(str.Split(cr));
+                lst = new List<string>(mailboxes.ToString().Split(cr));
 
                 // Show all registered mailboxes
                 for (i = 0; i != lst.Count; )
@@ -75,7 +74,7 @@ namespace SaveMailConsoleCS
                         lst.Remove("");
                     else
                     {
-                        Console.WriteLine((i + 1).ToString() + ")" + lst[i].ToString());
+                        Console.WriteLine((i + 1).ToString() + ")" + lst[i]);
                         i++;
                     }
                 }
@@ -94,9 +93,9 @@ namespace SaveMailConsoleCS
                 // The trailing backslash lets file names be appended directly. Option 3 passes
                 // this folder path itself as the target.
                 savefolder += "\\";
-                Console.WriteLine("Save mail messages from " + lst[j].ToString() + " to " + savefolder);
+                Console.WriteLine("Save mail messages from " + lst[j] + " to " + savefolder);
                 int count = 0;
-                mailbox = MailProcessor.MPWrap.OpenMailbox(lst[j].ToString());
+                mailbox = MailProcessor.MPWrap.OpenMailbox(lst[j]);
                 // OpenMailbox returns a handle. It counts as opened only when greater than
                 // OMS_NOERROR (0x0F00 = 3840), so every small error code from 0 to 20 falls to the
                 // else branch.
@@ -178,7 +177,7 @@ namespace SaveMailConsoleCS
             {
                 // This catches parse errors, a bad list index, folder creation errors, and native
                 // load failures thrown after registration.
-                Console.WriteLine("Application execute problem: " + ex.Message.ToString());
+                Console.WriteLine("Application execute problem: " + ex.Message);
                 if (mailbox > MailProcessor.MPErrors.OMS_NOERROR)
                     MailProcessor.MPWrap.CloseMailbox(mailbox);
             }

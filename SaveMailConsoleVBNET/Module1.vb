@@ -32,8 +32,7 @@ Module Module1
                 ' Splitting on vbCrLf yields empty entries, such as after a trailing separator;
                 ' skipping them keeps the menu numbers contiguous.
                 If MailboxArrayStr(Index).Length > 0 Then
-                    Dim n As Integer = Count + 1
-                    Console.WriteLine(n.ToString + ")" + MailboxArrayStr(Index))
+                    Console.WriteLine((Count + 1).ToString + ")" + MailboxArrayStr(Index))
                     ReDim Preserve MailboxArray(Count + 1)
                     MailboxArray(Count) = MailboxArrayStr(Index)
                     Count += 1
@@ -53,14 +52,14 @@ Module Module1
             ' concatenation.
             MailStorePath += "\"
 
-            Console.WriteLine("Save mail messages from " & MailboxArray(MailboxNumber).ToString & " to " & MailStorePath)
+            Console.WriteLine("Save mail messages from " & MailboxArray(MailboxNumber) & " to " & MailStorePath)
 
             Dim nRes As Integer
             Dim NumberOfProcessedObjects As Integer = 0
-            hMailbox = OpenMailbox(MailboxArray(MailboxNumber).ToString)
-            ' Values above 3840 are used as a mailbox handle; anything else is printed as an error
-            ' code.
-            If hMailbox > 3840 Then
+            hMailbox = OpenMailbox(MailboxArray(MailboxNumber))
+            ' Values above OMS_NOERROR are used as a mailbox handle; anything else is printed as an
+            ' error code.
+            If hMailbox > MPErrors.OMS_NOERROR Then
                 Console.WriteLine("Mailbox is open, now choose object type to save:")
                 Console.WriteLine(" 1) mail messages")
                 Console.WriteLine(" 2) mail messages text only")
@@ -69,7 +68,7 @@ Module Module1
                 Console.Write("Please enter object type number and press enter: ")
 
                 Dim ObjectTypeNumber As Integer = Convert.ToInt32(Console.ReadLine)
-                nRes = 3840
+                nRes = MPErrors.OMS_NOERROR
                 Dim Folder, Mail As Integer
                 For Folder = 0 To GetFolderCount(hMailbox) - 1
                     For Mail = 0 To GetMailCount(hMailbox, Folder) - 1
@@ -81,26 +80,26 @@ Module Module1
                                 nRes = SaveMailToFile(hMailbox, Folder, Mail, MailStorePath + hMailbox.ToString + "_" + Folder.ToString + "_" + Mail.ToString)
                                 'Save mail messages text only
                             Case 2
-                                nRes = SaveMailToFileAs(hMailbox, Folder, Mail, MailStorePath + hMailbox.ToString + "_" + Folder.ToString + "_" + Mail.ToString + ".txt", 2)
+                                nRes = SaveMailToFileAs(hMailbox, Folder, Mail, MailStorePath + hMailbox.ToString + "_" + Folder.ToString + "_" + Mail.ToString + ".txt", MPSaveFlags.SaveAsText)
                                 'Save attached files
                             Case 3
                                 ' Only the folder is passed here, so the attachment file names
                                 ' come from the SDK call.
-                                nRes = SaveMailToFileAs(hMailbox, Folder, Mail, MailStorePath, 4)
+                                nRes = SaveMailToFileAs(hMailbox, Folder, Mail, MailStorePath, MPSaveFlags.SaveAttach)
                             Case Else
                                 Console.WriteLine("Bad object type.")
-                                nRes = 10
+                                nRes = MPErrors.OMS_BADMESSAGE
                         End Select
-                        If nRes = 0 Then
+                        If nRes = MPErrors.OMS_OK Then
                             NumberOfProcessedObjects = NumberOfProcessedObjects + 1
                         End If
 
                         ' Exit For leaves the mail loop; the folder loop is left after it.
-                        If nRes = 16 Then
+                        If nRes = MPErrors.OMS_MAILBOXSDKNOTREGISTER Then
                             Console.WriteLine("You use unregistered Mail Processor SDK copy.")
                             Exit For
                         End If
-                        If nRes = 10 Then
+                        If nRes = MPErrors.OMS_BADMESSAGE Then
                             Exit For
                         End If
 
@@ -108,7 +107,7 @@ Module Module1
                         ' the previous one on the same line.
                         Console.Write("Processed objects count: " & NumberOfProcessedObjects.ToString & Chr(13))
                     Next
-                    If nRes = 16 Or nRes = 10 Then
+                    If nRes = MPErrors.OMS_MAILBOXSDKNOTREGISTER Or nRes = MPErrors.OMS_BADMESSAGE Then
                         Exit For
                     End If
                 Next
@@ -124,8 +123,8 @@ Module Module1
 
 
         Catch ex As Exception
-            Console.WriteLine("Application execute problem: " + ex.Message.ToString)
-            If hMailbox > 3840 Then
+            Console.WriteLine("Application execute problem: " + ex.Message)
+            If hMailbox > MPErrors.OMS_NOERROR Then
                 CloseMailbox(hMailbox)
             End If
         End Try
