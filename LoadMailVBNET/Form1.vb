@@ -40,22 +40,22 @@ Public Class Form1
 
 
 
-        Dim Str As New System.Text.StringBuilder(4016)
-        Engine.GetAllMailboxes(Str)
-        Dim TmpStr As String
-        TmpStr = ""
+        Dim Mailboxes As New System.Text.StringBuilder(4016)
+        Engine.GetAllMailboxes(Mailboxes)
+        Dim MailboxName As String
+        MailboxName = ""
         ' Names arrive separated by line breaks: LF is skipped and CR ends a name. A name is added
         ' only when its CR is reached, so text after the last CR never appears, and empty names
         ' are not added.
-        For Idx As Integer = 0 To Str.Length() - 1
-            If Str(Idx) = Chr(10) Then
-            ElseIf Str(Idx) = Chr(13) Then
-                If TmpStr <> Nothing Then
-                    ListBox1.Items.Add(TmpStr)
-                    TmpStr = ""
+        For Idx As Integer = 0 To Mailboxes.Length() - 1
+            If Mailboxes(Idx) = Chr(10) Then
+            ElseIf Mailboxes(Idx) = Chr(13) Then
+                If MailboxName <> Nothing Then
+                    ListBox1.Items.Add(MailboxName)
+                    MailboxName = ""
                 End If
             Else
-                TmpStr = TmpStr & Str(Idx)
+                MailboxName = MailboxName & Mailboxes(Idx)
             End If
         Next
 
