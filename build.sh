@@ -1,5 +1,5 @@
 #!/usr/bin/env bash
-# Builds the Engine.dll stand-in and all six parts, then runs every test under Mono and Xvfb.
+# Builds the Engine.dll stand-in and all parts, then runs every test under Mono and Xvfb.
 set -euo pipefail
 cd "$(dirname "$0")"
 make -C stubs/engine
